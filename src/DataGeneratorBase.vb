@@ -48,7 +48,7 @@ Public MustInherit Class DataGeneratorBase(Of T)
 		End If
 		Dim list As New System.Collections.ObjectModel.Collection(Of T)
 		For i As Integer = 1 To count Step 1
-			list.Add(Generate)
+			list.Add(Me.Generate())
 		Next i
 		Return list
 	End Function

@@ -57,7 +57,7 @@ Public Class FormatGenerator
 		' Working on a copy leaves the stored arguments holding their generators, so each call
 		' draws fresh values. Only top-level elements are inspected, and any other object is
 		' passed through unchanged.
-		Dim args(m_Args.Length) As Object
+		Dim args(m_Args.Length - 1) As Object
 		Array.Copy(m_Args, args, m_Args.Length)
 		For i As Integer = 0 To args.Length - 1 Step 1
 			Dim arg As Object = args(i)

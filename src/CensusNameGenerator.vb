@@ -37,7 +37,7 @@ Public MustInherit Class CensusNameGenerator
 	  ByVal sampleFile As String _
 	 ) As System.Collections.Generic.IList(Of String)
 		Dim names As New System.Collections.Generic.List(Of String)
-		Dim reader As StreamReader = File.OpenText(sampleFile)
+		Dim reader As StreamReader = File.OpenText(sampleFile.Replace("\"c, Path.DirectorySeparatorChar))
 		While (True)
 			Dim line As String = reader.ReadLine
 			If (line Is Nothing) Then

@@ -18,9 +18,9 @@ Public Class GeneratorTests
 	''' <summary>
 	'''   The names of a census data file as NameList capitalizes them.
 	''' </summary>
-	Private Shared Function NamesIn(ByVal sampleFile As String) As IEnumerable(Of String)
+	Private Shared Function NamesIn(ByVal sampleFile As String) As String()
 		Return IO.File.ReadAllLines(IO.Path.Combine("SampleData", sampleFile)).Select( _
-		 Function(line) Globalization.CultureInfo.InvariantCulture.TextInfo.ToTitleCase(line.Split(" "c)(0).ToLower()))
+		 Function(line) Globalization.CultureInfo.InvariantCulture.TextInfo.ToTitleCase(line.Split(" "c)(0).ToLower())).ToArray()
 	End Function
 
 	<Fact()> _
@@ -125,8 +125,8 @@ Public Class GeneratorTests
 
 	<Fact()> _
 	Public Sub FirstNamesComeFromTheFilesOfTheirGenders()
-		Dim female As IEnumerable(Of String) = NamesIn("dist_female_first.txt")
-		Dim male As IEnumerable(Of String) = NamesIn("dist_male_first.txt")
+		Dim female As String() = NamesIn("dist_female_first.txt")
+		Dim male As String() = NamesIn("dist_male_first.txt")
 		Assert.Contains("Mary", female)
 		Assert.Equal(female.Order(), Draws(New FirstNameGenerator(FirstNameGenerator.Genders.Female)).Order())
 		Assert.Equal(male.Order(), Draws(New FirstNameGenerator(FirstNameGenerator.Genders.Male)).Order())

@@ -37,21 +37,22 @@ Public MustInherit Class CensusNameGenerator
 	  ByVal sampleFile As String _
 	 ) As System.Collections.Generic.IList(Of String)
 		Dim names As New System.Collections.Generic.List(Of String)
-		Dim reader As StreamReader = File.OpenText(sampleFile.Replace("\"c, Path.DirectorySeparatorChar))
-		While (True)
-			Dim line As String = reader.ReadLine
-			If (line Is Nothing) Then
-				Exit While
-			End If
-			' Each line must contain a space, and the name is the text before the first one. A
-			' line with no space, including an empty line, makes Substring throw.
-			Dim name As String = line.Substring(0, line.IndexOf(" "c))
-			' Only the first letter stays upper case, so "SMITH 1.0" becomes "Smith". An empty
-			' name, from a line that starts with a space, throws here.
-			name = name.Substring(0, 1).ToUpper() & _
-			 name.Substring(1).ToLower()
-			names.Add(name)
-		End While
+		Using reader As StreamReader = File.OpenText(sampleFile.Replace("\"c, Path.DirectorySeparatorChar))
+			While (True)
+				Dim line As String = reader.ReadLine
+				If (line Is Nothing) Then
+					Exit While
+				End If
+				' Each line must contain a space, and the name is the text before the first one. A
+				' line with no space, including an empty line, makes Substring throw.
+				Dim name As String = line.Substring(0, line.IndexOf(" "c))
+				' Only the first letter stays upper case, so "SMITH 1.0" becomes "Smith". An empty
+				' name, from a line that starts with a space, throws here.
+				name = name.Substring(0, 1).ToUpper() & _
+				 name.Substring(1).ToLower()
+				names.Add(name)
+			End While
+		End Using
 		Return names
 	End Function
 

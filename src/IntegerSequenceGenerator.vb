@@ -44,9 +44,10 @@ Public Class IntegerSequenceGenerator
 	''' </returns>
 	Public Overrides Function Generate() As Integer
 		' The seed itself is never returned first. Seed 0 with step 1 yields 1, 2, 3 and so
-		' on. When adding the step would pass Integer.MaxValue, the sequence restarts and
-		' returns the initial seed.
-		If (m_Seed <= Integer.MaxValue - m_Step) Then
+		' on. When adding the step would pass Integer.MaxValue (or Integer.MinValue, for a
+		' negative step), the sequence restarts and returns the initial seed.
+		If (m_Step >= 0 AndAlso m_Seed <= Integer.MaxValue - m_Step) OrElse _
+		 (m_Step < 0 AndAlso m_Seed >= Integer.MinValue - m_Step) Then
 			m_Seed += m_Step
 		Else
 			m_Seed = m_InitialSeed

@@ -73,10 +73,10 @@ Public Class NullableGenerator(Of T As Structure)
 	''' </returns>
 	Public Overrides Function Generate() As T?
 		' NextDouble returns a value from 0 up to but excluding 1. With probability 0.25,
-		' draws up to 0.25 give null, about one call in four. A probability of 1 therefore
+		' draws below 0.25 give null, one call in four. A probability of 1 therefore
 		' always gives null.
 		Dim random As Double = m_Random.NextDouble
-		If (random <= m_NullProbablity) Then
+		If (random < m_NullProbablity) Then
 			Return Nothing
 		Else
 			' The wrapped generator is called only on the non-null branch, so a stateful

@@ -69,13 +69,16 @@ Public Class GeneratorTests
 		Assert.Equal(15, generator.Generate())
 		Assert.Equal(20, generator.Generate())
 		Assert.Equal(1, New IntegerSequenceGenerator().Generate())
+		Assert.Equal(New Integer() {7, 4}, New IntegerSequenceGenerator(10, -3).Generate(2))
 	End Sub
 
 	<Fact()> _
-	Public Sub SequenceRestartsAtItsSeedBeforePassingMaxValue()
+	Public Sub SequenceRestartsAtItsSeedBeforePassingMaxOrMinValue()
 		Dim generator As New IntegerSequenceGenerator(Integer.MaxValue - 1, 1)
 		Assert.Equal(Integer.MaxValue, generator.Generate())
 		Assert.Equal(Integer.MaxValue - 1, generator.Generate())
+		Dim down As New IntegerSequenceGenerator(Integer.MinValue + 1, -1)
+		Assert.Equal(New Integer() {Integer.MinValue, Integer.MinValue + 1}, down.Generate(2))
 	End Sub
 
 	<Fact()> _
@@ -142,6 +145,8 @@ Public Class GeneratorTests
 	<Fact()> _
 	Public Sub LastNamesComeFromTheirFile()
 		Assert.Equal(NamesIn("dist_all_last.txt").Order(), Draws(New LastNameGenerator()).Order())
+		' The file was closed after reading: nothing still holds it open.
+		IO.File.Open(IO.Path.Combine("SampleData", "dist_all_last.txt"), IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.None).Dispose()
 	End Sub
 
 End Class
